@@ -16,7 +16,7 @@ Public Class frmTaranga
 
     Dim FOption As Int16
 
-    Private Sub SetLabelText_ThreadSafe(ByVal [Label] As Excel.Label, ByVal [text] As [String])
+    Private Sub SetLabelText_ThreadSafe(ByVal [Label] As Label, ByVal [text] As [String])
         Try
             If Label.InvokeRequired Then
                 Dim d As New SetLabelText_Delegate(AddressOf SetLabelText_ThreadSafe)
@@ -28,9 +28,9 @@ Public Class frmTaranga
         End Try
     End Sub
 
-    Public Delegate Sub SetLabelText_Delegate(ByVal [Label] As Excel.Label, ByVal [text] As String)
+    Public Delegate Sub SetLabelText_Delegate(ByVal [Label] As Label, ByVal [text] As String)
 
-    Private Sub SetTxtText_ThreadSafe(ByVal txt As Excel.TextBox, ByVal [text] As [String])
+    Private Sub SetTxtText_ThreadSafe(ByVal txt As TextBox, ByVal [text] As [String])
         Try
             If txt.InvokeRequired Then
                 Dim d As New SetLabelText_Delegate(AddressOf SetLabelText_ThreadSafe)
@@ -42,7 +42,7 @@ Public Class frmTaranga
         End Try
     End Sub
 
-    Public Delegate Sub SetTxtText_Delegate(ByVal txt As Excel.TextBox, ByVal [text] As String)
+    Public Delegate Sub SetTxtText_Delegate(ByVal txt As TextBox, ByVal [text] As String)
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cboFNOption.SelectedIndex = 0
@@ -113,9 +113,9 @@ Public Class frmTaranga
             fsGB = Math.Round(fsMB / 1024, 2)
             ' Display the file name or the full path, as chosen
             If FOption = 0 Then
-                ' The substring keeps the leading backslash and Trim removes it, so "C:\rec\a.wav"
-                ' becomes "\a.wav" and then "a.wav".
-                dt.Rows.Add(wavFilePath.Substring(wavFilePath.LastIndexOf("\")).Trim("\"), wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
+                ' The substring keeps the leading separator and Trim removes it, so "C:\rec\a.wav"
+                ' becomes "\a.wav" and then "a.wav" (with "/" where that is the separator).
+                dt.Rows.Add(wavFilePath.Substring(wavFilePath.LastIndexOf(Path.DirectorySeparatorChar)).Trim(Path.DirectorySeparatorChar), wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
             ElseIf FOption = 1 Then
                 dt.Rows.Add(wavFilePath, wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
             End If
@@ -239,7 +239,7 @@ Public Class frmTaranga
         ' The totals accumulate in fields across files, so they and the table are reset before
         ' every run.
         dt.Rows.Clear()
-        dgv.DataSource = ""
+        dgv.DataSource = Nothing
         WFs.Clear()
         cmdEnlist.Enabled = False
         cmdGenerateReport.Enabled = False
