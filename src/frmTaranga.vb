@@ -66,83 +66,91 @@ Public Class frmTaranga
     End Sub
 
     Private Sub bgw_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgw.DoWork
-        ' Entries ending in .wav are taken as files. Everything else is searched as a folder.
-        For j As Integer = 0 To lstSelected.Items.Count - 1
-            If lstSelected.Items(j).ToString.EndsWith(".wav", StringComparison.OrdinalIgnoreCase) Then
-                WFs.Add(lstSelected.Items(j).ToString)
-            Else ' process folder
-                ' Subfolders are searched too. WFs keeps duplicates, so a file reached twice gets
-                ' two rows and is counted twice in the totals.
-                Dim wavFiles As String() = Directory.GetFiles(lstSelected.Items(j), "*.wav", SearchOption.AllDirectories)
-                For Each wavFile As String In wavFiles
-                    WFs.Add(wavFile)
-                Next
+        Try
+            ' Entries ending in .wav are taken as files. Everything else is searched as a folder.
+            For j As Integer = 0 To lstSelected.Items.Count - 1
+                If lstSelected.Items(j).ToString.EndsWith(".wav", StringComparison.OrdinalIgnoreCase) Then
+                    WFs.Add(lstSelected.Items(j).ToString)
+                Else ' process folder
+                    ' Subfolders are searched too. WFs keeps duplicates, so a file reached twice gets
+                    ' two rows and is counted twice in the totals.
+                    Dim wavFiles As String() = Directory.GetFiles(lstSelected.Items(j), "*.wav", SearchOption.AllDirectories)
+                    For Each wavFile As String In wavFiles
+                        WFs.Add(wavFile)
+                    Next
+                End If
+
+            Next
+
+            If WFs.Count = 0 Then
+                MsgBox("There is no wav file in the selected list", MsgBoxStyle.Information)
+                ' Releases the wait loop in cmdGenerateReport_Click even though no rows were added.
+                tracker = -1
+                Exit Sub
             End If
+            Dim totalDurationMS As Long
+            For i As Integer = 0 To WFs.Count - 1
+                Dim wavFilePath As String = WFs(i)
+                totalDurationMS = GetWavFileDurationInMilliseconds(wavFilePath)
 
-        Next
+                Dim wavFileInfo As New clsWavFileInfo
 
-        If WFs.Count = 0 Then
-            MsgBox("There is no wav file in the selected list", MsgBoxStyle.Information)
-            ' Releases the wait loop in cmdGenerateReport_Click even though no rows were added.
-            tracker = -1
-            Exit Sub
-        End If
-        Dim totalDurationMS As Long
-        For i As Integer = 0 To WFs.Count - 1
-            Dim wavFilePath As String = WFs(i)
-            totalDurationMS = GetWavFileDurationInMilliseconds(wavFilePath)
-
-            Dim wavFileInfo As New clsWavFileInfo
-
-            wavFileInfo = GetWavFileInfo(wavFilePath)
+                wavFileInfo = GetWavFileInfo(wavFilePath)
 
 
-            totalMS += wavFileInfo.durationMS
+                totalMS += wavFileInfo.durationMS
 
 
-            ' Calculate file size in bytes
-            Dim fileInfo As New IO.FileInfo(wavFilePath)
-            Dim fileSizeBytes As Long = fileInfo.Length
-            totalBytes += fileSizeBytes
+                ' Calculate file size in bytes
+                Dim fileInfo As New IO.FileInfo(wavFilePath)
+                Dim fileSizeBytes As Long = fileInfo.Length
+                totalBytes += fileSizeBytes
 
-            ' Convert file size to KB, MB, and GB
-            fsKB = Math.Round(fileSizeBytes / 1024, 2)
-            ' MB and GB come from the already-rounded value. For example, 1,500,000 bytes gives
-            ' 1464.84 KB, then 1.43 MB, then 0 GB.
+                ' Convert file size to KB, MB, and GB
+                fsKB = Math.Round(fileSizeBytes / 1024, 2)
+                ' MB and GB come from the already-rounded value. For example, 1,500,000 bytes gives
+                ' 1464.84 KB, then 1.43 MB, then 0 GB.
+                fsMB = Math.Round(fsKB / 1024, 2)
+                fsGB = Math.Round(fsMB / 1024, 2)
+                ' Display the file name or the full path, as chosen
+                If FOption = 0 Then
+                    ' The substring keeps the leading separator and Trim removes it, so "C:\rec\a.wav"
+                    ' becomes "\a.wav" and then "a.wav" (with "/" where that is the separator).
+                    dt.Rows.Add(wavFilePath.Substring(wavFilePath.LastIndexOf(Path.DirectorySeparatorChar)).Trim(Path.DirectorySeparatorChar), wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
+                ElseIf FOption = 1 Then
+                    dt.Rows.Add(wavFilePath, wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
+                End If
+
+                tracker += 1
+            Next
+
+            Dim hhmmss As String = FormatDuration(totalMS)
+            fsKB = Math.Round(totalBytes / 1024, 2)
             fsMB = Math.Round(fsKB / 1024, 2)
             fsGB = Math.Round(fsMB / 1024, 2)
-            ' Display the file name or the full path, as chosen
-            If FOption = 0 Then
-                ' The substring keeps the leading separator and Trim removes it, so "C:\rec\a.wav"
-                ' becomes "\a.wav" and then "a.wav" (with "/" where that is the separator).
-                dt.Rows.Add(wavFilePath.Substring(wavFilePath.LastIndexOf(Path.DirectorySeparatorChar)).Trim(Path.DirectorySeparatorChar), wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
-            ElseIf FOption = 1 Then
-                dt.Rows.Add(wavFilePath, wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
-            End If
-
-            tracker += 1
-        Next
-
-        Dim hhmmss As String = FormatDuration(totalMS)
-        fsKB = Math.Round(totalBytes / 1024, 2)
-        fsMB = Math.Round(fsKB / 1024, 2)
-        fsGB = Math.Round(fsMB / 1024, 2)
 
 
-        dt.Rows.Add()
+            dt.Rows.Add()
 
-        ' The column indexes follow the order in Form1_Load: 0 name, 8 duration text, 9
-        ' milliseconds, 10 to 12 KB/MB/GB, 13 bytes. Reordering the columns there means changing
-        ' these.
-        dt.Rows(dt.Rows.Count - 1)(0) = "Total:"
-        dt.Rows(dt.Rows.Count - 1)(8) = hhmmss
-        dt.Rows(dt.Rows.Count - 1)(9) = totalMS
-        dt.Rows(dt.Rows.Count - 1)(10) = fsKB
-        dt.Rows(dt.Rows.Count - 1)(11) = fsMB
-        dt.Rows(dt.Rows.Count - 1)(12) = fsGB
-        dt.Rows(dt.Rows.Count - 1)(13) = totalBytes
+            ' The column indexes follow the order in Form1_Load: 0 name, 8 duration text, 9
+            ' milliseconds, 10 to 12 KB/MB/GB, 13 bytes. Reordering the columns there means changing
+            ' these.
+            dt.Rows(dt.Rows.Count - 1)(0) = "Total:"
+            dt.Rows(dt.Rows.Count - 1)(8) = hhmmss
+            dt.Rows(dt.Rows.Count - 1)(9) = totalMS
+            dt.Rows(dt.Rows.Count - 1)(10) = fsKB
+            dt.Rows(dt.Rows.Count - 1)(11) = fsMB
+            dt.Rows(dt.Rows.Count - 1)(12) = fsGB
+            dt.Rows(dt.Rows.Count - 1)(13) = totalBytes
 
-        tracker = -1
+        Catch ex As Exception
+            ' A folder or file that cannot be read ends the report: its rows so far are dropped, so
+            ' no partial totals are shown.
+            dt.Rows.Clear()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            tracker = -1
+        End Try
 
     End Sub
 
@@ -221,8 +229,8 @@ Public Class frmTaranga
                 Exporting = True
                 bgwExport.RunWorkerAsync()
 
-                ' Waits until bgwExport_DoWork clears Exporting, which it does only after
-                ' ExportDataTableToExcel returns.
+                ' Waits until bgwExport_DoWork clears Exporting, which it does once
+                ' ExportDataTableToExcel returns or fails.
                 Do While Exporting = True
 
                 Loop
@@ -378,7 +386,11 @@ Public Class frmTaranga
     End Sub
 
     Private Sub bgwExport_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgwExport.DoWork
-        ExportDataTableToExcel(ExcleFP)
+        Try
+            ExportDataTableToExcel(ExcleFP)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        End Try
         Exporting = False
 
     End Sub

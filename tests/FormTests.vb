@@ -46,6 +46,32 @@ Public Class FormTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Clicks the button and answers each window it opens, in turn, from another thread: a message
+    ''' box from a worker leaves the form's own thread waiting in the click. Gives how many were answered.
+    ''' </summary>
+    Private Function ClickAndAnswer(ByVal button As Button, ByVal ParamArray answers As Action(Of Form)()) As Integer
+        Dim answered As New List(Of Form)
+        Dim answerer As New Threading.Thread(Sub()
+                                                 For Each answer In answers
+                                                     Dim window As Form = Nothing
+                                                     Do While window Is Nothing
+                                                         Threading.Thread.Sleep(100)
+                                                         Try
+                                                             window = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f IsNot frm AndAlso Not answered.Contains(f))
+                                                         Catch ex As InvalidOperationException
+                                                         End Try
+                                                     Loop
+                                                     window.Invoke(answer, window)
+                                                     answered.Add(window)
+                                                 Next
+                                             End Sub) With {.IsBackground = True}
+        answerer.Start()
+        button.PerformClick()
+        answerer.Join(10000)
+        Return answered.Count
+    End Function
+
     Private Shared Sub ClickButton(ByVal dialog As Form, ByVal text As String)
         Find(Of Button)(dialog, Function(b) b.Text = text).PerformClick()
     End Sub
@@ -129,5 +155,27 @@ Public Class FormTests
             Assert.Equal(rows(0), cells(2))
             Assert.Equal(rows(3), cells(5))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub GenerateReportWithAListedFileGoneShowsTheErrorAndNoReport()
+        ShowForm()
+        frm.lstSelected.Items.AddRange({rec, IO.Path.Combine(dir, "gone.wav")})
+        Assert.Equal(1, ClickAndAnswer(frm.cmdGenerateReport, Sub(box) ClickButton(box, "OK")))
+        Assert.Equal(0, frm.dgv.Rows.Count)
+        Assert.Equal({"", "", ""}, {frm.txtWavFiles.Text, frm.txtGB.Text, frm.txthhmmss.Text})
+    End Sub
+
+    <Fact>
+    Public Sub ExportThatCannotWriteShowsTheErrorAndGivesExportBack()
+        GenerateReport(0)
+        ' The folder named is a file, so the workbook cannot be written.
+        Dim path = IO.Path.Combine(dir, "c.wav", "Taranga.xlsx")
+        Assert.Equal(2, ClickAndAnswer(frm.cmdExport, Sub(dialog)
+                                                          Find(Of ComboBox)(dialog, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                                                          ClickButton(dialog, "Save")
+                                                      End Sub, Sub(box) ClickButton(box, "OK")))
+        Assert.True(frm.cmdExport.Enabled)
+        Assert.Equal("Export", frm.cmdExport.Text)
     End Sub
 End Class
