@@ -33,7 +33,7 @@ Public Class frmTaranga
     Private Sub SetTxtText_ThreadSafe(ByVal txt As TextBox, ByVal [text] As [String])
         Try
             If txt.InvokeRequired Then
-                Dim d As New SetLabelText_Delegate(AddressOf SetLabelText_ThreadSafe)
+                Dim d As New SetTxtText_Delegate(AddressOf SetTxtText_ThreadSafe)
                 Me.Invoke(d, New Object() {txt, text})
             Else
                 txt.Text = text
