@@ -36,14 +36,7 @@ Public Class FormTests
 
     ''' <summary>Clicks Enlist and hands the dialog it opens to answer.</summary>
     Private Sub Enlist(ByVal answer As Action(Of Form))
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f IsNot frm)
-                                   If dialog IsNot Nothing Then t.Stop() : answer(dialog)
-                               End Sub
-            t.Start()
-            frm.cmdEnlist.PerformClick()
-        End Using
+        ClickAndAnswer(frm.cmdEnlist, answer)
     End Sub
 
     ''' <summary>
