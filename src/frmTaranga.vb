@@ -7,7 +7,7 @@ Public Class frmTaranga
     Dim WFs As New ArrayList
     Dim systemFolderPath As String
     Dim tracker As Integer
-    Dim ExcleFP As String
+    Dim ExcelFilePath As String
     Dim totalMS As Long = 0
     Dim totalBytes As Long = 0
     Dim fsKB, fsMB, fsGB As Double
@@ -222,7 +222,7 @@ Public Class frmTaranga
             saveFileDialog.FileName = "Taranga.xlsx"
             If saveFileDialog.ShowDialog() = DialogResult.OK Then
                 ' Kept in a field because bgwExport_DoWork reads the path from here.
-                ExcleFP = saveFileDialog.FileName
+                ExcelFilePath = saveFileDialog.FileName
 
                 cmdExport.Text = "Exporting..."
                 cmdExport.Enabled = False
@@ -387,7 +387,7 @@ Public Class frmTaranga
 
     Private Sub bgwExport_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgwExport.DoWork
         Try
-            ExportDataTableToExcel(ExcleFP)
+            ExportDataTableToExcel(ExcelFilePath)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
