@@ -44,9 +44,9 @@ Public Class frmTaranga
 
     Public Delegate Sub SetTxtText_Delegate(ByVal txt As TextBox, ByVal [text] As String)
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTaranga_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cboFNOption.SelectedIndex = 0
-        ' Define DataTable columns to match DurationInfo attributes
+        ' Define DataTable columns to match clsWavFileInfo fields
         dt.Columns.Add("FileName", GetType(String))
         ' Columns are positional. The dt.Rows.Add calls in bgw_DoWork pass values in exactly this
         ' order.
@@ -132,7 +132,7 @@ Public Class frmTaranga
 
             dt.Rows.Add()
 
-            ' The column indexes follow the order in Form1_Load: 0 name, 8 duration text, 9
+            ' The column indexes follow the order in frmTaranga_Load: 0 name, 8 duration text, 9
             ' milliseconds, 10 to 12 KB/MB/GB, 13 bytes. Reordering the columns there means changing
             ' these.
             dt.Rows(dt.Rows.Count - 1)(0) = "Total:"
