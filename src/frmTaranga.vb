@@ -88,14 +88,10 @@ Public Class frmTaranga
                 tracker = -1
                 Exit Sub
             End If
-            Dim totalDurationMS As Long
             For i As Integer = 0 To WFs.Count - 1
                 Dim wavFilePath As String = WFs(i)
-                totalDurationMS = GetWavFileDurationInMilliseconds(wavFilePath)
 
-                Dim wavFileInfo As New clsWavFileInfo
-
-                wavFileInfo = GetWavFileInfo(wavFilePath)
+                Dim wavFileInfo As clsWavFileInfo = GetWavFileInfo(wavFilePath)
 
 
                 totalMS += wavFileInfo.durationMS

@@ -43,10 +43,6 @@ Module modWavFile
         Return info
     End Function
 
-    Function GetWavFileDurationInMilliseconds(ByVal filePath As String) As Long
-        Return GetWavFileInfo(filePath).durationMS
-    End Function
-
     ''' <summary>
     ''' Formats milliseconds as hh:mm:ss.ms. Hours do not wrap at 24, since totals use it too.
     ''' </summary>
