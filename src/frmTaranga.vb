@@ -4,7 +4,7 @@ Imports System.Runtime.InteropServices
 
 Public Class frmTaranga
     Dim dt As New DataTable ' Create a DataTable to store the wav file durations
-    Dim WFs As New ArrayList
+    Dim WavFilePaths As New ArrayList
     Dim systemFolderPath As String
     Dim tracker As Integer
     Dim ExcelFilePath As String
@@ -14,7 +14,7 @@ Public Class frmTaranga
 
     Dim Exporting As Boolean = False
 
-    Dim FOption As Int16
+    Dim FileNameOption As Int16
 
     Private Sub SetLabelText_ThreadSafe(ByVal [Label] As Label, ByVal [text] As [String])
         Try
@@ -70,26 +70,26 @@ Public Class frmTaranga
             ' Entries ending in .wav are taken as files. Everything else is searched as a folder.
             For j As Integer = 0 To lstSelected.Items.Count - 1
                 If lstSelected.Items(j).ToString.EndsWith(".wav", StringComparison.OrdinalIgnoreCase) Then
-                    WFs.Add(lstSelected.Items(j).ToString)
+                    WavFilePaths.Add(lstSelected.Items(j).ToString)
                 Else ' process folder
-                    ' Subfolders are searched too. WFs keeps duplicates, so a file reached twice gets
+                    ' Subfolders are searched too. WavFilePaths keeps duplicates, so a file reached twice gets
                     ' two rows and is counted twice in the totals.
                     Dim wavFiles As String() = Directory.GetFiles(lstSelected.Items(j), "*.wav", SearchOption.AllDirectories)
                     For Each wavFile As String In wavFiles
-                        WFs.Add(wavFile)
+                        WavFilePaths.Add(wavFile)
                     Next
                 End If
 
             Next
 
-            If WFs.Count = 0 Then
+            If WavFilePaths.Count = 0 Then
                 MsgBox("There is no wav file in the selected list", MsgBoxStyle.Information)
                 ' Releases the wait loop in cmdGenerateReport_Click even though no rows were added.
                 tracker = -1
                 Exit Sub
             End If
-            For i As Integer = 0 To WFs.Count - 1
-                Dim wavFilePath As String = WFs(i)
+            For i As Integer = 0 To WavFilePaths.Count - 1
+                Dim wavFilePath As String = WavFilePaths(i)
 
                 Dim wavFileInfo As clsWavFileInfo = GetWavFileInfo(wavFilePath)
 
@@ -109,11 +109,11 @@ Public Class frmTaranga
                 fsMB = Math.Round(fsKB / 1024, 2)
                 fsGB = Math.Round(fsMB / 1024, 2)
                 ' Display the file name or the full path, as chosen
-                If FOption = 0 Then
+                If FileNameOption = 0 Then
                     ' The substring keeps the leading separator and Trim removes it, so "C:\rec\a.wav"
                     ' becomes "\a.wav" and then "a.wav" (with "/" where that is the separator).
                     dt.Rows.Add(wavFilePath.Substring(wavFilePath.LastIndexOf(Path.DirectorySeparatorChar)).Trim(Path.DirectorySeparatorChar), wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
-                ElseIf FOption = 1 Then
+                ElseIf FileNameOption = 1 Then
                     dt.Rows.Add(wavFilePath, wavFileInfo.fmtSize, wavFileInfo.audioFormat, wavFileInfo.numChannels, wavFileInfo.sampleRate, wavFileInfo.byteRate, wavFileInfo.blockAlign, wavFileInfo.bitsPerSample, wavFileInfo.durationHhMmSsMs, wavFileInfo.durationMS, fsKB, fsMB, fsGB, fileSizeBytes)
                 End If
 
@@ -244,7 +244,7 @@ Public Class frmTaranga
         ' every run.
         dt.Rows.Clear()
         dgv.DataSource = Nothing
-        WFs.Clear()
+        WavFilePaths.Clear()
         cmdEnlist.Enabled = False
         cmdGenerateReport.Enabled = False
         cmdDelist.Enabled = False
@@ -253,9 +253,9 @@ Public Class frmTaranga
         ' while tracker is above -1.
         tracker = 0
 
-        ' Read here before the worker starts, because bgw_DoWork uses FOption rather than the
+        ' Read here before the worker starts, because bgw_DoWork uses FileNameOption rather than the
         ' combo box.
-        FOption = cboFNOption.SelectedIndex
+        FileNameOption = cboFNOption.SelectedIndex
         totalMS = 0
         totalBytes = 0
 
