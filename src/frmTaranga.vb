@@ -84,8 +84,7 @@ Public Class frmTaranga
 
             If WavFilePaths.Count = 0 Then
                 MsgBox("There is no wav file in the selected list", MsgBoxStyle.Information)
-                ' Releases the wait loop in cmdGenerateReport_Click even though no rows were added.
-                tracker = -1
+                ' Finally releases the wait loop in cmdGenerateReport_Click even though no rows were added.
                 Exit Sub
             End If
             For i As Integer = 0 To WavFilePaths.Count - 1
